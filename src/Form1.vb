@@ -324,6 +324,8 @@ Public Class Form1
           k = t.w : t.w = t.h : t.h = k
       End Select
     End If
+    ' MouseUp follows and would drop the turned tile centred on the click.
+    DragTile = NullTile
     PictureBox1.Invalidate()
 
   End Sub
