@@ -768,7 +768,6 @@ Public Class Form1
       If Me.Text <> "Tatami Tiler" Then
         Throw New IO.IOException("This is not a Tatami Tiler file.")
       End If
-      Tiles.Clear()
       Mode = SR.ReadLine()
       If Mode = "Fixed" Then
         RadioButton3.Checked = True
@@ -784,13 +783,16 @@ Public Class Form1
       ' Must run before tiles are built, because TileClass turns cells into pixels with the
       ' current CellSize.
       SetScale()
+      ' Cleared only now, because the radio buttons above deal a new set when they change.
+      Tiles.Clear()
 
       Dim Xpos, Ypos As Integer
 
       Me.Text = SR.ReadLine()
       PatioWidth = Val(Me.Text) : Me.Text = Me.Text.Substring(InStr(Me.Text, ","))
       PatioHeight = Val(Me.Text)
-      NumericUpDown5.Value = PatioWidth : NumericUpDown6.Value = PatioHeight
+      ' Setting NumericUpDown5 resets PatioHeight from NumericUpDown6, so the height is read again.
+      NumericUpDown5.Value = PatioWidth : NumericUpDown6.Value = Val(Me.Text)
       While Not (SR.EndOfStream)
         Me.Text = SR.ReadLine()
         ' InStr is 1-based, so Substring at that value starts just past the comma. For " 3,
