@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports Tatami_Tiler
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -57,12 +54,14 @@ Module Driver
     Click(f, MouseButtons.Left, t.x + t.w \ 2, t.y + t.h \ 2, 2)
   End Sub
 
-  ''' <summary>Drags tile t by its centre to (x, y), by default where its top-left lands in cell (i, j).</summary>
-  Sub Move(f As Form1, t As Form1.TileClass, i As Integer, j As Integer, Optional x As Integer = -1, Optional y As Integer = -1)
+  ''' <summary>
+  ''' Drags tile t by its centre and drops it where its top-left lands in cell (i, j), or off that
+  ''' point by nudge pixels right and down.
+  ''' </summary>
+  Sub Move(f As Form1, t As Form1.TileClass, i As Integer, j As Integer, Optional nudge As Integer = 0)
     Dim c As Integer = Member(f, "CellSize")
-    If x < 0 Then x = i * c + t.w \ 2 : y = j * c + t.h \ 2
     Raise(f, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, t.x + t.w \ 2, t.y + t.h \ 2, 0))
-    Raise(f, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+    Raise(f, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, i * c + t.w \ 2 + nudge, j * c + t.h \ 2 + nudge, 0))
   End Sub
 
   ''' <summary>Drags a file over the board and drops it there when the board takes it.</summary>

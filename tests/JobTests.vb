@@ -1,6 +1,3 @@
-Imports Microsoft.VisualBasic.ApplicationServices
-Imports Tatami_Tiler
-
 ''' <summary>One test for each job of JOBS.md, through Form1 as My.Application opens it.</summary>
 Public Class JobTests
 
@@ -70,7 +67,7 @@ Public Class JobTests
   Sub Job06_ADroppedTileSnapsToTheNearestCellAndIsUsed()
     Using f = Open()
       Dim t = TileAt(f, 1, 8)
-      Move(f, t, 0, 0, 395, 250)
+      Move(f, t, 5, 3, nudge:=20)
       Assert.Equal({302, 182}, {t.x, t.y})
       Assert.True(t.used)
     End Using
@@ -85,7 +82,8 @@ Public Class JobTests
       Assert.Equal({62, 482, 116, 176}, {t.x, t.y, t.w, t.h})
       Dim q = TileAt(f, 5, 8)
       DoubleClickTile(f, q)
-      Assert.Equal({"4mer", "302", "116"}, {q.type, q.x.ToString(), q.w.ToString()})
+      Assert.Equal("4mer", q.type)
+      Assert.Equal({302, 116}, {q.x, q.w})
     End Using
   End Sub
 

@@ -1,5 +1,3 @@
-Imports Tatami_Tiler
-
 ''' <summary>The rules and error paths that the jobs rest on.</summary>
 Public Class RuleTests
 
