@@ -306,7 +306,8 @@ Public Class Form1
     Dim t As TileClass = FindTile(e.X, e.Y), k As Integer
 
     If My.Computer.Keyboard.ShiftKeyDown Then
-      Tiles.Remove(t)
+      ' On empty board or in a gutter t is NullTile, which is not in Tiles.
+      If t IsNot NullTile Then Tiles.Remove(t)
     Else
       ' Swapping w and h keeps the top-left corner fixed. Square types are left alone.
       Select Case t.type

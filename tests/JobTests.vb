@@ -90,7 +90,10 @@ Public Class JobTests
   <Fact>
   Sub Job08_ShiftDoubleClickRemovesATile()
     Using f = Open()
-      WithShift(Sub() DoubleClickTile(f, TileAt(f, 1, 8)))
+      WithShift(Sub()
+                  DoubleClickTile(f, TileAt(f, 1, 8))
+                  Click(f, MouseButtons.Left, 700, 100, 2)
+                End Sub)
       Assert.Equal("1mer*2 4mer*2 H2mer*2", Kinds(f))
     End Using
   End Sub
