@@ -620,7 +620,8 @@ Public Class Form1
 
   Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
     ' The image is cropped to the bounding box of all tiles, placed or not. With no tiles, MinX
-    ' stays 1000 and the width comes out negative.
+    ' stays 1000 and the width would come out negative, so there is no image.
+    If Tiles.Count = 0 Then Exit Sub
     Dim mx As Integer = MinX()
     Dim my As Integer = MinY()
     Dim w As Integer = MaxX() - MinX()

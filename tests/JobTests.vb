@@ -202,6 +202,8 @@ Public Class JobTests
         Dim p = img.GetPixel(5, 5)
         Assert.True(p.R > 200 AndAlso p.G > 200 AndAlso p.B < 50, "a monomer's yellow, as near as GIF's palette comes")
       End Using
+      f.RadioButton4.Checked = True : f.Button8.PerformClick()
+      f.Button2.PerformClick()
     End Using
   End Sub
 End Class
