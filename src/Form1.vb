@@ -21,7 +21,7 @@ Public Class Form1
 
   ''' <summary>
   ''' A mat with pixel position and size. used stays False until the tile is first dropped by a
-  ''' drag.
+  ''' drag, or is loaded from a file that saved it placed.
   ''' </summary>
   Class TileClass
     Public x As Integer
@@ -735,9 +735,9 @@ Public Class Form1
         SW.WriteLine(Scale)
         SW.WriteLine(Str(PatioWidth) + "," + Str(PatioHeight))
         For Each m In Tiles
-          ' One line per tile: cell column, cell row, type. Str puts a space before non-negative
-          ' numbers, which Val skips on loading.
-          SW.WriteLine(Str((m.x) \ CellSize) + "," + Str((m.y) \ CellSize) + "," & (m.Type))
+          ' One line per tile: cell column, cell row, type, placed (True or False). Str puts a space
+          ' before non-negative numbers, which Val skips on loading.
+          SW.WriteLine(Str((m.x) \ CellSize) + "," + Str((m.y) \ CellSize) + "," & (m.Type) & "," & m.used)
         Next
         SW.Close()
       Catch ex As System.IO.IOException
@@ -765,6 +765,7 @@ Public Class Form1
   Private Sub LoadFile(ByVal filename)
     Dim FS As New System.IO.FileStream(filename, IO.FileMode.Open, IO.FileAccess.Read)
     Dim SR As New System.IO.StreamReader(FS)
+    Dim t As TileClass
     Try
       Me.Text = SR.ReadLine()
       If Me.Text <> "Tatami Tiler" Then
@@ -798,15 +799,19 @@ Public Class Form1
       While Not (SR.EndOfStream)
         Me.Text = SR.ReadLine()
         ' InStr is 1-based, so Substring at that value starts just past the comma. For " 3,
-        ' 8,H6mer", Val gives 3, then " 8,H6mer" gives 8, then "H6mer" is left.
+        ' 8,H6mer,True", Val gives 3, then " 8,H6mer,True" gives 8, then "H6mer,True" is left,
+        ' whose last field tells a placed tile. A line without it loads unplaced.
         Xpos = Val(Me.Text) : Me.Text = Me.Text.Substring(InStr(Me.Text, ","))
         Ypos = Val(Me.Text) : Me.Text = Me.Text.Substring(InStr(Me.Text, ","))
-        Tiles.Add(New TileClass(Xpos, Ypos, Me.Text))
+        t = New TileClass(Xpos, Ypos, Me.Text.Split(","c)(0))
+        t.used = Me.Text.EndsWith(",True")
+        Tiles.Add(t)
       End While
-      SR.Close()
       PictureBox1.Invalidate()
     Catch ex As System.IO.IOException
       MsgBox(ex.Message)
+    Finally
+      SR.Close()
     End Try
 
   End Sub

@@ -171,8 +171,9 @@ Public Class JobTests
     Using f = Open()
       Move(f, TileAt(f, 1, 8), 5, 3)
       Dim path = SaveThrough(f.SaveFileDialog2, f.Button7)
-      Assert.Equal({"Tatami Tiler", "Fixed", "Large", " 5, 4", " 5, 3,H6mer", " 5, 8,4mer", " 7, 8,4mer",
-                    " 1, 1,H2mer", " 3, 1,H2mer", " 1, 0,1mer", " 2, 0,1mer"}, IO.File.ReadAllLines(path & ".txt"))
+      Assert.Equal({"Tatami Tiler", "Fixed", "Large", " 5, 4", " 5, 3,H6mer,True", " 5, 8,4mer,False",
+                    " 7, 8,4mer,False", " 1, 1,H2mer,False", " 3, 1,H2mer,False", " 1, 0,1mer,False",
+                    " 2, 0,1mer,False"}, IO.File.ReadAllLines(path & ".txt"))
     End Using
   End Sub
 
@@ -182,13 +183,14 @@ Public Class JobTests
       f.NumericUpDown5.Value = 7 : f.NumericUpDown6.Value = 7
       f.RadioButton4.Checked = True
       Dim path = TempPath()
-      IO.File.WriteAllLines(path, {"Tatami Tiler", "Fixed", "Medium", " 6, 3", " 2, 3,V6mer", " 4, 3,1mer"})
+      IO.File.WriteAllLines(path, {"Tatami Tiler", "Fixed", "Medium", " 6, 3", " 2, 3,V6mer,True", " 4, 3,1mer"})
       Drop(f, path)
       Assert.True(f.RadioButton3.Checked AndAlso f.RadioButton2.Checked)
       Assert.Equal({6D, 3D}, {f.NumericUpDown5.Value, f.NumericUpDown6.Value})
       Assert.Equal({6, 3}, {Member(f, "PatioWidth"), Member(f, "PatioHeight")})
       Assert.Equal("1mer*1 V6mer*1", Kinds(f))
       Assert.Equal({62, 92}, {TileAt(f, 2, 3).x, TileAt(f, 2, 3).y})
+      Assert.Equal({True, False}, {TileAt(f, 2, 3).used, TileAt(f, 4, 3).used})
     End Using
   End Sub
 
