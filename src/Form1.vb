@@ -456,7 +456,7 @@ Public Class Form1
     u = Convert.ToInt64(ScrWidth - NumericUpDown5.Value) \ 2
     v = Convert.ToInt64(ScrHeight - NumericUpDown6.Value) \ 2
     If Mode = "Fixed" Then
-      e.Graphics.FillRectangle(New SolidBrush(Color.Gainsboro), u * CellSize, v * CellSize, Convert.ToSingle(NumericUpDown5.Value * CellSize), Convert.ToSingle(NumericUpDown6.Value * CellSize))
+      e.Graphics.FillRectangle(Brushes.Gainsboro, u * CellSize, v * CellSize, Convert.ToSingle(NumericUpDown5.Value * CellSize), Convert.ToSingle(NumericUpDown6.Value * CellSize))
     End If
     For Each m In Tiles
       DrawTile(e.Graphics, m)
@@ -576,7 +576,9 @@ Public Class Form1
   End Function
 
   Private Sub DrawTile(ByVal g As Graphics, ByVal t As TileClass)
-    g.FillRectangle(New SolidBrush(t.colour), t.x, t.y, t.w, t.h)
+    Using b As New SolidBrush(t.colour)
+      g.FillRectangle(b, t.x, t.y, t.w, t.h)
+    End Using
     g.DrawRectangle(Pens.Black, t.x, t.y, t.w, t.h)
   End Sub
 
@@ -630,7 +632,9 @@ Public Class Form1
     Dim g As Graphics = Graphics.FromImage(bm)
     g.Clear(Color.WhiteSmoke)
     For Each m In Tiles
-      g.FillRectangle(New SolidBrush(m.colour), m.x - mx, m.y - my, m.w, m.h)
+      Using b As New SolidBrush(m.colour)
+        g.FillRectangle(b, m.x - mx, m.y - my, m.w, m.h)
+      End Using
       g.DrawRectangle(Pens.Black, m.x - mx, m.y - my, m.w, m.h)
     Next
     If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -638,6 +642,7 @@ Public Class Form1
       If Not fname.EndsWith(".gif") Then fname += ".gif"
       bm.Save(fname, System.Drawing.Imaging.ImageFormat.Gif)
     End If
+    g.Dispose() : bm.Dispose()
   End Sub
 
   Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
