@@ -17,7 +17,7 @@ Public Class Form1
   Private Shared PatioWidth As Integer
   Private Shared PatioHeight As Integer
 
-  Private AbortInterrupFlag As Boolean = True
+  Private AbortInterruptFlag As Boolean = True
 
   ''' <summary>
   ''' A mat with pixel position and size. used stays False until the tile is first dropped by a
@@ -101,7 +101,7 @@ Public Class Form1
     CheckBox1.Checked = True
     ' The radio buttons above fire their handlers while this flag is still True, so NewSet does
     ' not run from them during loading. It runs once at the end.
-    AbortInterrupFlag = False
+    AbortInterruptFlag = False
     NullTile = New TileClass(0, 0, "Null")
     CalculateArea()
     SetScale()
@@ -481,7 +481,7 @@ Public Class Form1
       Next
       For i = 1 To ScrWidth - 1
         For j = 1 To ScrHeight - 1
-          If TestVetex(i, j) Then DrawSpot(e.Graphics, i, j)
+          If TestVertex(i, j) Then DrawSpot(e.Graphics, i, j)
         Next
       Next
     End If
@@ -490,7 +490,7 @@ Public Class Form1
   ''' <summary>
   ''' A vertex is flagged when more than two placed tiles have a corner there.
   ''' </summary>
-  Private Function TestVetex(ByVal i As Integer, ByVal j As Integer) As Boolean
+  Private Function TestVertex(ByVal i As Integer, ByVal j As Integer) As Boolean
     Dim n As Integer = 0
     For Each m In Tiles
       If BelongTo(i, j, m) And m.used Then n += 1
@@ -657,7 +657,7 @@ Public Class Form1
     End If
     ' CellSize must change before NewSet, which places the tiles in pixels.
     SetScale()
-    If AbortInterrupFlag Then Exit Sub
+    If AbortInterruptFlag Then Exit Sub
     NewSet()
   End Sub
 
@@ -668,7 +668,7 @@ Public Class Form1
       Mode = "Fixed" : GroupBox1.BringToFront()
     Else : Mode = "Free" : GroupBox3.BringToFront()
     End If
-    If AbortInterrupFlag Then Exit Sub
+    If AbortInterruptFlag Then Exit Sub
     NewSet()
   End Sub
 
