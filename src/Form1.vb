@@ -189,7 +189,7 @@ Public Class Form1
         Case "4mer"
           'H2mers above and below, V2mers left and right
           If TestEdge(i, j, i + 2, j) Then
-            u = FindTile2(i, j - 1)
+            u = FindTileAtCell(i, j - 1)
             If u.type = "H2mer" Then
               ' u's index is looked up after t is gone, so the shift from the first RemoveAt does
               ' not matter. The joined tile goes to the end and stays unused until dragged.
@@ -197,19 +197,19 @@ Public Class Form1
               Tiles.Add(New TileClass(i, j - 1, "V6mer"))
             End If
           ElseIf TestEdge(i + 2, j, i + 2, j + 2) Then
-            u = FindTile2(i + 2, j)
+            u = FindTileAtCell(i + 2, j)
             If u.type = "V2mer" Then
               Tiles.RemoveAt(Tiles.Index(t)) : Tiles.RemoveAt(Tiles.Index(u))
               Tiles.Add(New TileClass(i, j, "H6mer"))
             End If
           ElseIf TestEdge(i, j + 2, i + 2, j + 2) Then
-            u = FindTile2(i, j + 2)
+            u = FindTileAtCell(i, j + 2)
             If u.type = "H2mer" Then
               Tiles.RemoveAt(Tiles.Index(t)) : Tiles.RemoveAt(Tiles.Index(u))
               Tiles.Add(New TileClass(i, j, "V6mer"))
             End If
           ElseIf TestEdge(i, j, i, j + 2) Then
-            u = FindTile2(i - 1, j)
+            u = FindTileAtCell(i - 1, j)
             If u.type = "V2mer" Then
               Tiles.RemoveAt(Tiles.Index(t)) : Tiles.RemoveAt(Tiles.Index(u))
               Tiles.Add(New TileClass(i - 1, j, "H6mer"))
@@ -218,13 +218,13 @@ Public Class Form1
         Case "H2mer"
           'H2mers above and below
           If TestEdge(i, j, i + 2, j) Then
-            u = FindTile2(i, j - 1)
+            u = FindTileAtCell(i, j - 1)
             If u.type = "H2mer" Then
               Tiles.RemoveAt(Tiles.Index(t)) : Tiles.RemoveAt(Tiles.Index(u))
               Tiles.Add(New TileClass(i, j - 1, "4mer"))
             End If
           ElseIf TestEdge(i, j + 1, i + 2, j + 1) Then
-            u = FindTile2(i, j + 1)
+            u = FindTileAtCell(i, j + 1)
             If u.type = "H2mer" Then
               Tiles.RemoveAt(Tiles.Index(t)) : Tiles.RemoveAt(Tiles.Index(u))
               Tiles.Add(New TileClass(i, j, "4mer"))
@@ -233,13 +233,13 @@ Public Class Form1
         Case "V2mer"
           'V2mers on left and right
           If TestEdge(i + 1, j, i + 1, j + 2) Then
-            u = FindTile2(i + 1, j)
+            u = FindTileAtCell(i + 1, j)
             If u.type = "V2mer" Then
               Tiles.RemoveAt(Tiles.Index(t)) : Tiles.RemoveAt(Tiles.Index(u))
               Tiles.Add(New TileClass(i, j, "4mer"))
             End If
           ElseIf TestEdge(i, j, i, j + 2) Then
-            u = FindTile2(i - 1, j)
+            u = FindTileAtCell(i - 1, j)
             If u.type = "V2mer" Then
               Tiles.RemoveAt(Tiles.Index(t)) : Tiles.RemoveAt(Tiles.Index(u))
               Tiles.Add(New TileClass(i - 1, j, "4mer"))
@@ -248,25 +248,25 @@ Public Class Form1
         Case "1mer"
           '1mers above, below, left and right
           If TestEdge(i, j, i + 1, j) Then
-            u = FindTile2(i, j - 1)
+            u = FindTileAtCell(i, j - 1)
             If u.type = "1mer" Then
               Tiles.RemoveAt(Tiles.Index(t)) : Tiles.RemoveAt(Tiles.Index(u))
               Tiles.Add(New TileClass(i, j - 1, "V2mer"))
             End If
           ElseIf TestEdge(i + 1, j, i + 1, j + 1) Then
-            u = FindTile2(i + 1, j)
+            u = FindTileAtCell(i + 1, j)
             If u.type = "1mer" Then
               Tiles.RemoveAt(Tiles.Index(t)) : Tiles.RemoveAt(Tiles.Index(u))
               Tiles.Add(New TileClass(i, j, "H2mer"))
             End If
           ElseIf TestEdge(i, j + 1, i + 1, j + 1) Then
-            u = FindTile2(i, j + 1)
+            u = FindTileAtCell(i, j + 1)
             If u.type = "1mer" Then
               Tiles.RemoveAt(Tiles.Index(t)) : Tiles.RemoveAt(Tiles.Index(u))
               Tiles.Add(New TileClass(i, j, "V2mer"))
             End If
           ElseIf TestEdge(i, j, i, j + 1) Then
-            u = FindTile2(i - 1, j)
+            u = FindTileAtCell(i - 1, j)
             If u.type = "1mer" Then
               Tiles.RemoveAt(Tiles.Index(t)) : Tiles.RemoveAt(Tiles.Index(u))
               Tiles.Add(New TileClass(i - 1, j, "H2mer"))
@@ -403,7 +403,7 @@ Public Class Form1
     Return t
   End Function
 
-  Private Function FindTile2(ByVal i As Integer, ByVal j As Integer) As TileClass
+  Private Function FindTileAtCell(ByVal i As Integer, ByVal j As Integer) As TileClass
     Dim t As TileClass = NullTile
     For Each m In Tiles
       ' Integer division recovers the cell because the Gutter/2 offset is smaller than CellSize.
