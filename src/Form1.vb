@@ -145,7 +145,6 @@ Public Class Form1
     ' a 10- or 20-row screen.
     n = m4 : x = 1 : y = 8
     If Scale = "Medium" Then y = 18
-    n = m4
     Do While n > 0
       Tiles.Add(New TileClass(x, y, "H6mer"))
       n -= 1
@@ -453,10 +452,10 @@ Public Class Form1
     Dim i, j, u, v As Integer
     ' These are the cell margins that centre the patio. At Large with a 5 x 4 patio, u = (15 - 5)
     ' \ 2 = 5 and v = (10 - 4) \ 2 = 3.
-    u = Convert.ToInt64(ScrWidth - NumericUpDown5.Value) \ 2
-    v = Convert.ToInt64(ScrHeight - NumericUpDown6.Value) \ 2
+    u = (ScrWidth - NumericUpDown5.Value) \ 2
+    v = (ScrHeight - NumericUpDown6.Value) \ 2
     If Mode = "Fixed" Then
-      e.Graphics.FillRectangle(Brushes.Gainsboro, u * CellSize, v * CellSize, Convert.ToSingle(NumericUpDown5.Value * CellSize), Convert.ToSingle(NumericUpDown6.Value * CellSize))
+      e.Graphics.FillRectangle(Brushes.Gainsboro, u * CellSize, v * CellSize, NumericUpDown5.Value * CellSize, NumericUpDown6.Value * CellSize)
     End If
     For Each m In Tiles
       DrawTile(e.Graphics, m)
@@ -706,8 +705,7 @@ Public Class Form1
   End Sub
 
   Private Sub Button8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button8.Click
-    Dim flag As Boolean, j As Integer = 8
-    If Scale = "Medium" Then j = 18
+    Dim flag As Boolean
     flag = True
     ' Removing from a collection invalidates its enumerator, so the scan restarts after each
     ' removal until a pass removes nothing.
