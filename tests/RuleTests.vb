@@ -1,4 +1,4 @@
-''' <summary>The rules and error paths that the jobs rest on.</summary>
+''' <summary>The rules and error paths that the uses in UseTests rest on.</summary>
 Public Class RuleTests
 
   <Fact>

@@ -1,8 +1,8 @@
-''' <summary>One test for each job of JOBS.md, through Form1 as My.Application opens it.</summary>
-Public Class JobTests
+''' <summary>One test for each thing a user does with Form1, driven as the program shows it.</summary>
+Public Class UseTests
 
   <Fact>
-  Sub Job01_StartOpensForm1WithTheFixedLargeSetDealt()
+  Sub StartOpensForm1WithTheFixedLargeSetDealt()
     Dim app = Activator.CreateInstance(GetType(Form1).Assembly.GetType("Tatami_Tiler.My.MyApplication"), True)
     GetType(WindowsFormsApplicationBase).GetMethod("OnCreateMainForm", Hidden).Invoke(app, Nothing)
     Using f As Form1 = GetType(WindowsFormsApplicationBase).GetProperty("MainForm", Hidden).GetValue(app)
@@ -17,7 +17,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job02_MonomersFillThePatioBetweenZeroAndFifty()
+  Sub MonomersFillThePatioBetweenZeroAndFifty()
     Using f = Open()
       f.NumericUpDown2.Value = 1
       Assert.Equal(4D, f.NumericUpDown1.Value)
@@ -29,7 +29,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job03_NewSetDealsTheSpinnersCounts()
+  Sub NewSetDealsTheSpinnersCounts()
     Using f = Open()
       f.NumericUpDown2.Value = 3 : f.NumericUpDown3.Value = 1
       f.Button1.PerformClick()
@@ -38,7 +38,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job04_FreeModeShowsItsPanelDealsItsSetAndDrawsNoPatio()
+  Sub FreeModeShowsItsPanelDealsItsSetAndDrawsNoPatio()
     Using f = Open()
       Assert.True(IsColour(Board(f), 330, 200, Color.Gainsboro))
       f.RadioButton4.Checked = True
@@ -49,7 +49,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job05_MediumHalvesTheCellsAndLargeCapsThePatio()
+  Sub MediumHalvesTheCellsAndLargeCapsThePatio()
     Using f = Open()
       f.RadioButton2.Checked = True
       Assert.Equal(30, Member(f, "CellSize"))
@@ -64,7 +64,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job06_ADroppedTileSnapsToTheNearestCellAndIsUsed()
+  Sub ADroppedTileSnapsToTheNearestCellAndIsUsed()
     Using f = Open()
       Dim t = TileAt(f, 1, 8)
       Move(f, t, 5, 3, nudge:=20)
@@ -74,7 +74,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job07_DoubleClickTurnsATileAboutItsTopLeftCorner()
+  Sub DoubleClickTurnsATileAboutItsTopLeftCorner()
     Using f = Open()
       Dim t = TileAt(f, 1, 8)
       DoubleClickTile(f, t)
@@ -88,7 +88,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job08_ShiftDoubleClickRemovesATile()
+  Sub ShiftDoubleClickRemovesATile()
     Using f = Open()
       WithShift(Sub()
                   DoubleClickTile(f, TileAt(f, 1, 8))
@@ -99,7 +99,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job09_RightClickSplitsATileButNotAMonomer()
+  Sub RightClickSplitsATileButNotAMonomer()
     Using f = Open()
       ClickTile(f, TileAt(f, 1, 8), MouseButtons.Right)
       Assert.Equal({"4mer", "V2mer"}, {TileAt(f, 1, 8).type, TileAt(f, 3, 8).type})
@@ -109,7 +109,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job10_MiddleClickJoinsTwoPlacedTilesLyingFlush()
+  Sub MiddleClickJoinsTwoPlacedTilesLyingFlush()
     Using f = Open()
       Move(f, TileAt(f, 1, 0), 6, 4)
       Move(f, TileAt(f, 2, 0), 7, 4)
@@ -120,7 +120,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job11_ShowDefectsDrawsOpenLinesFlushEdgesAndCrowdedCorners()
+  Sub ShowDefectsDrawsOpenLinesFlushEdgesAndCrowdedCorners()
     Using f = Open()
       f.RadioButton4.Checked = True
       Move(f, TileAt(f, 1, 0), 3, 4) : Move(f, TileAt(f, 2, 0), 4, 4)
@@ -136,7 +136,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job12_FreeModeButtonsAddTiles()
+  Sub FreeModeButtonsAddTiles()
     Using f = Open()
       f.RadioButton4.Checked = True
       For Each b In {f.Button3, f.Button4, f.Button5, f.Button6}
@@ -147,7 +147,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job13_RemoveUnusedKeepsOnlyDroppedTiles()
+  Sub RemoveUnusedKeepsOnlyDroppedTiles()
     Using f = Open()
       f.RadioButton4.Checked = True
       Move(f, TileAt(f, 1, 8), 5, 3)
@@ -157,7 +157,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job14_StartAgainDealsTheFreeSetAnew()
+  Sub StartAgainDealsTheFreeSetAnew()
     Using f = Open()
       f.RadioButton4.Checked = True
       f.Button6.PerformClick()
@@ -167,7 +167,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job15_SaveSolutionWritesModeSizePatioAndTiles()
+  Sub SaveSolutionWritesModeSizePatioAndTiles()
     Using f = Open()
       Move(f, TileAt(f, 1, 8), 5, 3)
       Dim path = SaveThrough(f.SaveFileDialog2, f.Button7)
@@ -178,7 +178,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job16_ADroppedSolutionBringsBackExactlyItsModeSizePatioAndTiles()
+  Sub ADroppedSolutionBringsBackExactlyItsModeSizePatioAndTiles()
     Using f = Open()
       f.NumericUpDown5.Value = 7 : f.NumericUpDown6.Value = 7
       f.RadioButton4.Checked = True
@@ -195,7 +195,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Sub Job17_SaveImageWritesAGifCroppedToTheTiles()
+  Sub SaveImageWritesAGifCroppedToTheTiles()
     Using f = Open()
       Dim path = SaveThrough(f.SaveFileDialog1, f.Button2)
       Using img As New Bitmap(path & ".gif")
